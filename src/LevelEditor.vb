@@ -88,7 +88,7 @@ Public Class LevelEditor
         Dim tilesNode As XmlNode
         tilesNode = doc.SelectSingleNode("/TileTypes")
         Dim tileCount As Integer = tilesNode.ChildNodes.Count
-        For i As Integer = 0 To tileCount
+        For i As Integer = 0 To tileCount - 1
             ' Tiles are 32 x 32 and laid in one row, so tile 3 is cut from x = 96 to 127.
             Dim rect As New Rectangle(i * (32), 0, (32), 32)
             Dim fmt As Imaging.PixelFormat = tileset.PixelFormat

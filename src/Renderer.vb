@@ -15,6 +15,28 @@ Public Class Renderer
 
     Dim rectangle() As Integer
 
+    Public Sub New(ByVal control As Control)
+        Me.control = control
+        device = New Device(New Direct3D(), 0, DeviceType.Hardware, control.Handle, CreateFlags.HardwareVertexProcessing, New PresentParameters())
+        sprite = New Sprite(device)
+        grid = New Line(device)
+        selection = New Line(device)
+        ReDim rectangle(3)
+
+        'tilesetName is a path at start and a bare name once Map Properties has chosen it
+        Dim tilesetFile As String = LevelEditor.tilesetName
+        If Not tilesetFile.EndsWith(".png") Then
+            tilesetFile = LevelEditor.resFolder & "tiles/" & tilesetFile & ".png"
+        End If
+        tileset = Texture.FromFile(device, tilesetFile)
+
+        'load the scenery in the order LevelEditor lists it, so object values index the same images
+        objects = New List(Of Texture)
+        For Each file As IO.FileInfo In New IO.DirectoryInfo(LevelEditor.resFolder & "scenery").GetFiles("*.png")
+            objects.Add(Texture.FromFile(device, file.FullName))
+        Next
+    End Sub
+
     ''' <summary>
     ''' Layers draw as terrain, objects, grid, then selection, so each overlays the last.
     ''' </summary>
