@@ -196,6 +196,7 @@ Partial Class LevelEditor
         '
         'DXPanel
         '
+        Me.DXPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DXPanel.Location = New System.Drawing.Point(0, 0)
         Me.DXPanel.Name = "DXPanel"
         Me.DXPanel.Size = New System.Drawing.Size(159, 121)

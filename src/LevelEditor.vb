@@ -362,7 +362,8 @@ Public Class LevelEditor
 
     ''' <summary>
     ''' Recursive four-way fill over the flat row-major list. Moving by 1 steps one column and
-    ''' moving by mapWidth steps one row. The only bounds check is against data.Count.
+    ''' moving by mapWidth steps one row. data.Count bounds the top and bottom, and a step left or
+    ''' right is only taken inside the row.
     ''' </summary>
     Private Sub FloodFill(ByVal data As List(Of Integer), ByVal node As Integer, ByVal target As Integer, ByVal replacement As Integer)
         If (node >= 0 And node < data.Count) Then
@@ -374,8 +375,12 @@ Public Class LevelEditor
             End If
 
             data(node) = replacement
-            FloodFill(data, node - 1, target, replacement)
-            FloodFill(data, node + 1, target, replacement)
+            If node Mod mapWidth > 0 Then
+                FloodFill(data, node - 1, target, replacement)
+            End If
+            If node Mod mapWidth < mapWidth - 1 Then
+                FloodFill(data, node + 1, target, replacement)
+            End If
             FloodFill(data, node - mapWidth, target, replacement)
             FloodFill(data, node + mapWidth, target, replacement)
         End If
@@ -511,10 +516,10 @@ Public Class LevelEditor
 
         'draws the selection to the screen
         If selecting Then
-            ' Size is the tile difference from the start corner. A start of (2, 3) with the cursor
-            ' at (5, 4) shows 3 x 1, area 3.
-            Dim width As Integer = posX - selectionRect(0)
-            Dim height As Integer = posY - selectionRect(1)
+            ' Size counts the tiles with both corners included. A start of (2, 3) with the cursor
+            ' at (5, 4) shows 4 x 2, area 8.
+            Dim width As Integer = posX - selectionRect(0) + 1
+            Dim height As Integer = posY - selectionRect(1) + 1
 
             LabelRectangle.Text = "Position: (" & CStr(selectionRect(0)) & ", " & CStr(selectionRect(1)) & "), Size: " & CStr(width) & " x " & CStr(height) & ", Area: " & CStr(width * height)
 
