@@ -62,7 +62,7 @@ Public Class LevelEditor
         tileset = New Bitmap(tilesetName)
 
         'initialize tile map with empty tiles
-        For i As Integer = 0 To mapHeight * mapWidth
+        For i As Integer = 0 To mapHeight * mapWidth - 1
             tileMap.Add(-1)
             objectMap.Add(-1)
         Next

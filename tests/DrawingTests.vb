@@ -34,12 +34,13 @@ Public Class DrawingTests
     Public Sub ModeButtonsChooseTheLayer()
         Dim form As LevelEditor = Editor.EmptyForm()
         Editor.UseTool(form.PencilToolStripButton)
+        CType(form.FlowObjects.Controls("ObjectButton1"), RadioButton).PerformClick()
         CType(form.FlowTiles.Controls("TileButton0"), RadioButton).PerformClick()
 
         form.ObjectModeToolStripButton.PerformClick()
         Assert.False(form.TileModeToolStripButton.Checked)
         Editor.Drag(MouseButtons.Left, 2, 2, 2, 2)
-        Assert.Equal(0, Cell(form.objectMap, 2, 2))
+        Assert.Equal(1, Cell(form.objectMap, 2, 2))
         Assert.Equal(-1, Cell(form.tileMap, 2, 2))
 
         form.TileModeToolStripButton.PerformClick()

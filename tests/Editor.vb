@@ -9,6 +9,11 @@ Imports WindowsApplication1.My
 ''' </summary>
 Module Editor
     ''' <summary>
+    ''' How many cells the tile layer had right after the window loaded.
+    ''' </summary>
+    Public CellsAtLoad As Integer
+
+    ''' <summary>
     ''' The main window, loaded from res/ beside the tests on first use.
     ''' </summary>
     Function Form() As LevelEditor
@@ -17,6 +22,7 @@ Module Editor
             IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
             editor.Show()
             Application.DoEvents()
+            CellsAtLoad = editor.tileMap.Count
         End If
         Return editor
     End Function

@@ -5,5 +5,6 @@ Public Class StartTests
         Assert.Equal(5, form.FlowTiles.Controls.Count)
         Assert.Equal(3, form.FlowObjects.Controls.Count)
         Assert.NotNull(form.renderer)
+        Assert.Equal(20 * 15, Editor.CellsAtLoad)
     End Sub
 End Class
