@@ -465,13 +465,13 @@ Public Class LevelEditor
         Dim posX As Integer = Math.Floor(pos.X / 32)
         Dim posY As Integer = Math.Floor(pos.Y / 32)
         ' The end corner is recorded even outside the map, but the fill below only runs when it is
-        ' inside.
+        ' inside and the drag started on the map.
         selectionRect(2) = posX
         selectionRect(3) = posY
 
         'if the rectangle is within the bounds of the tilemap, fill the rectangle
-        If (posX < mapWidth And posY < mapHeight) Then
-            If drawMode = 1 Then
+        If (posX >= 0 And posY >= 0 And posX < mapWidth And posY < mapHeight) Then
+            If drawMode = 1 And selecting Then
                 If tileMode Then
                     If Not rightSelecting Then
                         FillRectangle(tileMap, selectionRect, SelectedTile)
@@ -516,19 +516,20 @@ Public Class LevelEditor
 
         'draws the selection to the screen
         If selecting Then
-            ' Size counts the tiles with both corners included. A start of (2, 3) with the cursor
-            ' at (5, 4) shows 4 x 2, area 8.
-            Dim width As Integer = posX - selectionRect(0) + 1
-            Dim height As Integer = posY - selectionRect(1) + 1
+            ' Size counts the tiles with both corners included, either way round. A start of (2, 3)
+            ' with the cursor at (5, 4), or of (5, 4) with the cursor at (2, 3), shows 4 x 2, area 8.
+            Dim width As Integer = Math.Abs(posX - selectionRect(0)) + 1
+            Dim height As Integer = Math.Abs(posY - selectionRect(1)) + 1
 
             LabelRectangle.Text = "Position: (" & CStr(selectionRect(0)) & ", " & CStr(selectionRect(1)) & "), Size: " & CStr(width) & " x " & CStr(height) & ", Area: " & CStr(width * height)
 
 
             'draws the selection to the screen
-            renderer.UpdateSelection((selectionRect(0) * (32)), (selectionRect(1) * (32)), (posX * (32)) + (32), ((posY * (32)) + (32)))
+            renderer.UpdateSelection((Math.Min(selectionRect(0), posX) * (32)), (Math.Min(selectionRect(1), posY) * (32)), (Math.Max(selectionRect(0), posX) * (32)) + (32), ((Math.Max(selectionRect(1), posY) * (32)) + (32)))
 
-            ' The box set just above runs from the start tile's corner to the far edge of the
-            ' cursor tile. With a start of 2 and the cursor at 5, that is pixels 64 to 192.
+            ' The box set just above runs from the near edge of the left or top tile to the far
+            ' edge of the other. With a start of 2 and the cursor at 5, or the other way round,
+            ' that is pixels 64 to 192.
             renderer.Draw()
 
         End If
@@ -563,14 +564,14 @@ Public Class LevelEditor
     Private Sub FillRectangle(ByVal data As List(Of Integer), ByVal rect() As Integer, ByVal tile As Integer)
         If rect(0) > rect(2) Then
             Dim temp As Integer = rect(0)
-            rect(0) = rect(2) + 1
-            rect(2) = temp - 1
+            rect(0) = rect(2)
+            rect(2) = temp
         End If
 
         If rect(1) > rect(3) Then
             Dim temp As Integer = rect(1)
-            rect(1) = rect(3) + 1
-            rect(3) = temp - 1
+            rect(1) = rect(3)
+            rect(3) = temp
         End If
 
         For i As Integer = rect(1) To rect(3)

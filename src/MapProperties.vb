@@ -10,12 +10,13 @@ Public Class MapProperties
 
         'find tilesets
         Dim files As New IO.DirectoryInfo(LevelEditor.resFolder & "tiles")
-        ' Each png in the tiles folder is listed by its name without extension. At least one must
-        ' exist, or setting SelectedIndex to 0 throws.
+        ComboTileset.Items.Clear()
+        ' Each png in the tiles folder is listed once, by its name without extension, and the
+        ' map's tileset, a path or a bare name, is selected by that name.
         For Each f As System.IO.FileInfo In files.GetFiles("*.png")
             ComboTileset.Items.Add(IO.Path.GetFileNameWithoutExtension(f.Name))
         Next
-        ComboTileset.SelectedIndex = 0
+        ComboTileset.SelectedItem = IO.Path.GetFileNameWithoutExtension(LevelEditor.tilesetName)
     End Sub
 
     Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
@@ -24,6 +25,7 @@ Public Class MapProperties
         LevelEditor.tilesetName = ComboTileset.SelectedItem
 
         Dim tileset As String = LevelEditor.resFolder & "tiles/" & LevelEditor.tilesetName & ".png"
+        LevelEditor.tileset.Dispose()
         LevelEditor.tileset = New Bitmap(tileset)
 
         LevelEditor.LabelMapSize.Text = NumericWidth.Value & " x " & NumericHeight.Value

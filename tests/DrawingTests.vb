@@ -89,23 +89,34 @@ Public Class DrawingTests
         Editor.UseTool(form.RectangleToolStripButton)
         CType(form.FlowTiles.Controls("TileButton3"), RadioButton).PerformClick()
 
-        Editor.Mouse("MouseDown", MouseButtons.Left, 2, 3)
-        Editor.Mouse("MouseMove", MouseButtons.Left, 5, 4)
-        Assert.True(form.LabelRectangle.Visible)
-        Assert.Equal("Position: (2, 3), Size: 4 x 2, Area: 8", form.LabelRectangle.Text)
-        Assert.Equal("(5, 4)", form.LabelMouseLocation.Text)
-        Editor.Mouse("MouseUp", MouseButtons.Left, 5, 4)
-        Assert.False(form.LabelRectangle.Visible)
-        For y As Integer = 0 To form.mapHeight - 1
-            For x As Integer = 0 To form.mapWidth - 1
-                Dim inside As Boolean = x >= 2 And x <= 5 And y >= 3 And y <= 4
-                Assert.Equal(If(inside, 3, -1), Cell(form.tileMap, x, y))
+        'the same rectangle dragged down and right, then up and left
+        For Each c As Integer() In {New Integer() {2, 3, 5, 4}, New Integer() {5, 4, 2, 3}}
+            Editor.EmptyForm()
+            Editor.Mouse("MouseDown", MouseButtons.Left, c(0), c(1))
+            Editor.Mouse("MouseMove", MouseButtons.Left, c(2), c(3))
+            Assert.True(form.LabelRectangle.Visible)
+            Assert.Equal("Position: (" & c(0) & ", " & c(1) & "), Size: 4 x 2, Area: 8", form.LabelRectangle.Text)
+            Assert.Equal("(" & c(2) & ", " & c(3) & ")", form.LabelMouseLocation.Text)
+            Assert.Equal(Color.Red.ToArgb(), Editor.PixelAt(2 * 32, 3 * 32 + 16).ToArgb())
+            Editor.Mouse("MouseUp", MouseButtons.Left, c(2), c(3))
+            Assert.False(form.LabelRectangle.Visible)
+            For y As Integer = 0 To form.mapHeight - 1
+                For x As Integer = 0 To form.mapWidth - 1
+                    Dim inside As Boolean = x >= 2 And x <= 5 And y >= 3 And y <= 4
+                    Assert.Equal(If(inside, 3, -1), Cell(form.tileMap, x, y))
+                Next
             Next
         Next
 
         Editor.Drag(MouseButtons.Right, 3, 3, 4, 4)
         Assert.Equal({-1, -1, 3, -1, -1, 3, -1}, form.tileMap.GetRange(3 * form.mapWidth, 7))
         Assert.Equal({-1, -1, 3, -1, -1, 3, -1}, form.tileMap.GetRange(4 * form.mapWidth, 7))
+
+        'a release left of the map fills nothing, and a press right of it starts no rectangle
+        Editor.EmptyForm()
+        Editor.Drag(MouseButtons.Left, 3, 3, -1, 3)
+        Editor.Drag(MouseButtons.Left, form.mapWidth, 1, 2, 2)
+        Assert.All(form.tileMap, Sub(value) Assert.Equal(-1, value))
     End Sub
 
     <Fact>

@@ -114,6 +114,16 @@ Public Class MapTests
         Next
         AnswerMapProperties(20, 15, True)
         Assert.Equal(300, form.objectMap.Count)
+
+        'Ok keeps the map's tileset, whichever png of the tiles folder it is
+        IO.File.Copy("res/tiles/outside.png", "res/tiles/second.png", True)
+        For Each name As String In {"second", "outside"}
+            form.tilesetName = name
+            AnswerMapProperties(20, 15, True)
+            Assert.Equal(name, form.tilesetName)
+            Assert.Equal(2, MyProject.Forms.MapProperties.ComboTileset.Items.Count)
+        Next
+        IO.File.Delete("res/tiles/second.png")
     End Sub
 
     <Fact>
