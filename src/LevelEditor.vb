@@ -90,10 +90,8 @@ Public Class LevelEditor
         Dim tileCount As Integer = tilesNode.ChildNodes.Count
         For i As Integer = 0 To tileCount - 1
             ' Tiles are 32 x 32 and laid in one row, so tile 3 is cut from x = 96 to 127.
-            Dim rect As New Rectangle(i * (32), 0, (32), 32)
-            Dim fmt As Imaging.PixelFormat = tileset.PixelFormat
-            Dim tileImage As Bitmap = tileset.Clone(rect, fmt)
-            tiles.Add(tileImage)
+            Dim rect As New Rectangle(i * 32, 0, 32, 32)
+            tiles.Add(tileset.Clone(rect, tileset.PixelFormat))
         Next
 
         'set selected image to the picture boxes
@@ -525,7 +523,7 @@ Public Class LevelEditor
 
 
             'draws the selection to the screen
-            renderer.UpdateSelection((Math.Min(selectionRect(0), posX) * (32)), (Math.Min(selectionRect(1), posY) * (32)), (Math.Max(selectionRect(0), posX) * (32)) + (32), ((Math.Max(selectionRect(1), posY) * (32)) + (32)))
+            renderer.UpdateSelection(Math.Min(selectionRect(0), posX) * 32, Math.Min(selectionRect(1), posY) * 32, Math.Max(selectionRect(0), posX) * 32 + 32, Math.Max(selectionRect(1), posY) * 32 + 32)
 
             ' The box set just above runs from the near edge of the left or top tile to the far
             ' edge of the other. With a start of 2 and the cursor at 5, or the other way round,
