@@ -34,12 +34,12 @@ Public Class MapProperties
         ' shrinking drops cells from the end, so cells keep their index, not their place: width 10
         ' to 8 moves cell 10 from (0,1) to (2,1).
         If LevelEditor.tileMap.Count < NumericHeight.Value * NumericWidth.Value Then
-            For i As Decimal = LevelEditor.tileMap.Count To NumericHeight.Value * NumericWidth.Value - 1 Step 1
+            For i As Decimal = LevelEditor.tileMap.Count To NumericHeight.Value * NumericWidth.Value - 1
                 LevelEditor.tileMap.Add(-1)
                 LevelEditor.objectMap.Add(-1)
             Next
         Else
-            For i As Decimal = NumericHeight.Value * NumericWidth.Value To LevelEditor.tileMap.Count - 1 Step 1
+            For i As Decimal = NumericHeight.Value * NumericWidth.Value To LevelEditor.tileMap.Count - 1
                 LevelEditor.tileMap.RemoveAt(LevelEditor.tileMap.Count - 1)
                 LevelEditor.objectMap.RemoveAt(LevelEditor.objectMap.Count - 1)
             Next

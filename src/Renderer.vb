@@ -48,7 +48,7 @@ Public Class Renderer
         sprite.Begin(SpriteFlags.AlphaBlend)
         Dim x As Integer
         Dim y As Integer
-        For i = 0 To LevelEditor.tileMap.Count - 1 Step 1
+        For i = 0 To LevelEditor.tileMap.Count - 1
             ' Cell i sits at column i Mod mapWidth and row i / mapWidth, 32 pixels each: with
             ' width 10, cell 13 draws at (96, 32). The value picks a 32-pixel column of the
             ' tileset strip; only 0 to 4 draw, so -1 stays empty.
@@ -62,7 +62,7 @@ Public Class Renderer
 
         'Draw Objects
         sprite.Begin(SpriteFlags.AlphaBlend)
-        For i = 0 To LevelEditor.objectMap.Count - 1 Step 1
+        For i = 0 To LevelEditor.objectMap.Count - 1
             ' Only object values 0 to 2 draw, each from its own texture in objects.
             If LevelEditor.objectMap(i) > -1 And LevelEditor.objectMap(i) < 3 Then
                 x = i Mod LevelEditor.mapWidth
@@ -76,11 +76,11 @@ Public Class Renderer
         grid.Begin()
         If My.Settings.Grids = True Then
             ' The loop includes mapWidth to also draw the closing edge: width 10 gives 11 lines.
-            For i = 0 To LevelEditor.mapWidth Step 1
-                grid.Draw(New Vector2() {New Vector2((i * 32), 0), New Vector2((i * 32), LevelEditor.mapHeight * 32)}, Drawing.Color.Black)
+            For i = 0 To LevelEditor.mapWidth
+                grid.Draw(New Vector2() {New Vector2(i * 32, 0), New Vector2(i * 32, LevelEditor.mapHeight * 32)}, Drawing.Color.Black)
             Next
-            For i = 0 To LevelEditor.mapHeight Step 1
-                grid.Draw(New Vector2() {New Vector2(0, (i * 32)), New Vector2((LevelEditor.mapWidth * 32), (i * 32))}, Drawing.Color.Black)
+            For i = 0 To LevelEditor.mapHeight
+                grid.Draw(New Vector2() {New Vector2(0, i * 32), New Vector2(LevelEditor.mapWidth * 32, i * 32)}, Drawing.Color.Black)
             Next
         End If
 
