@@ -6,9 +6,7 @@ Public Class Settings
     Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
         My.Settings.Grids = CheckGrids.Checked
         My.Settings.Save()
-        If LevelEditor.renderer IsNot Nothing Then
-            LevelEditor.renderer.Draw()
-        End If
+        LevelEditor.renderer.Draw()
         Me.Close()
     End Sub
 
